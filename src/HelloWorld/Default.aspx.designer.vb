@@ -1,0 +1,8 @@
+Option Strict On
+Option Explicit On
+
+
+Namespace HelloWorld
+Partial Public Class _Default
+End Class
+End Namespace
