@@ -37,6 +37,11 @@ Public Class SiteTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub NewDocumentPageWritesTheTrimmedValue()
+        Assert.Equal("Hello there", DocumentBody(site.PostBack("WordApplication_HelloWorld.aspx", "  Hello there  "), "Output.doc").Value)
+    End Sub
+
     ''' <summary>Checks that the response is a Word document sent as fileName and gives its body.</summary>
     Private Shared Function DocumentBody(response As HttpResponseMessage, fileName As String) As XElement
         Assert.Equal(fileName, response.Content.Headers.ContentDisposition.FileName)
