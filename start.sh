@@ -6,7 +6,7 @@ port=${1:-8080}
 root=$(cd "$(dirname "$0")/src" && pwd)
 run=${TMPDIR:-/tmp}/helloworld-site.$port
 mkdir -p "$run"
-trap 'kill $(jobs -p) 2>/dev/null' EXIT
+trap 'kill $(jobs -p) 2>/dev/null; wait; rm -rf "$run"' EXIT
 trap 'exit 143' INT TERM
 cat > "$run/nginx.conf" <<CONF
 daemon off;
