@@ -15,7 +15,7 @@ Public Partial Class WordTemplate_HelloWorld
             Dim wt As New WordTemplate()
 
             'Open the OfficeWriter Word template
-            wt.Open(Page.MapPath("templates\\template.docx"))
+            wt.Open(Page.MapPath("templates\template.docx"))
 
             'Get the value the user entered
             Dim NewValue As String = DataValueBox.Text.Trim()
